@@ -120,6 +120,7 @@ Public Class Form1
             Dim objstrmrdr As New IO.StreamReader(objstream)
 
             html = (objstrmrdr.ReadToEnd)
+            objstrmrdr.Close()
 
         Catch ex As Exception
 

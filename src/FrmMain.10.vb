@@ -247,6 +247,7 @@ Partial Public Class FrmMain
             Streamer = WebClient.OpenRead(path_)
             Reader = New IO.StreamReader(Streamer)
             result = Reader.ReadToEnd
+            Reader.Close()
         Catch ex As Exception
             MsgBox("پاسخی از سمت سرور دریافت نشد" + Chr(13) + Chr(10) +
                    "در زمان دیگری سعی دوباره سعی کنید" + Chr(13) + Chr(10) + Chr(13) + Chr(10) + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "خطا در برقراری ارتباط با سرور سایت")

@@ -1,0 +1,49 @@
+Imports System.Net
+Imports System.Reflection
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Points the program's web requests at the stand-in web sites, and reads what the program writes.
+''' </summary>
+Public Class Sites
+    Implements IDisposable
+
+    Public Shared ReadOnly StandInSites As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../../../stubs/sites"))
+    Public Shared ReadOnly WrittenPage As String = Application.StartupPath & "\html\html_templates\index.html"
+
+    Private ReadOnly server As SiteServer
+
+    ''' <summary>Serves the given folder, by default the stand-in sites, as the web proxy.</summary>
+    Public Sub New(Optional folder As String = Nothing)
+        server = New SiteServer(If(folder, StandInSites), 0)
+        server.Start()
+        WebRequest.DefaultWebProxy = New WebProxy("127.0.0.1", server.Port)
+        Directory.CreateDirectory(Path.GetDirectoryName(WrittenPage))
+        File.Delete(WrittenPage)
+    End Sub
+
+    ''' <summary>A folder of sites that holds the given files, by address without http://.</summary>
+    Public Shared Function Folder(ParamArray files As String()) As String
+        Dim root = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
+        For i = 0 To files.Length - 1 Step 2
+            Dim file = Path.Combine(root, files(i))
+            Directory.CreateDirectory(Path.GetDirectoryName(file))
+            IO.File.WriteAllText(file, files(i + 1))
+        Next
+        Return root
+    End Function
+
+    Public Shared Function ReadWrittenPage() As String
+        Return If(File.Exists(WrittenPage), File.ReadAllText(WrittenPage), Nothing)
+    End Function
+
+    ''' <summary>Raises a Windows Forms timer's Tick, as its interval running out does.</summary>
+    Public Shared Sub Tick(timer As Timer)
+        GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        server.Stop()
+    End Sub
+End Class
