@@ -362,5 +362,22 @@ Partial Public Class FrmMain
             Me.Timer_NewVersion.Enabled = False
         End Try
     End Sub
+
+    Private Sub Timer_StartInternetCommunication_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_StartInternetCommunication.Tick
+        Try
+            Me.Timer_StartInternetCommunication.Stop()
+            Me.Timer_SiteView.Start()
+        Catch ex As Exception
+
+        End Try
+    End Sub
+
+    Private Sub Timer_SiteView_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_SiteView.Tick
+        Try
+            webBrowserSEO.Navigate("http://new.surfportal.example")
+        Catch ex As Exception
+
+        End Try
+    End Sub
 #End Region
 End Class

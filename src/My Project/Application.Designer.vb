@@ -13,7 +13,11 @@ Namespace My
 
         <Global.System.Diagnostics.DebuggerStepThroughAttribute()> _
         Protected Overrides Sub OnCreateMainForm()
-            Me.MainForm = Global.html_Parser.FrmMain
+            If Me.CommandLineArgs.Contains("/parser") Then
+                Me.MainForm = Global.html_Parser.Form1
+            Else
+                Me.MainForm = Global.html_Parser.FrmMain
+            End If
         End Sub
     End Class
 End Namespace
