@@ -42,6 +42,7 @@ Partial Class FrmConfig
         Me.nudConnectionTimeOut.Maximum = New Decimal(New Integer() {60, 0, 0, 0})
         Me.nudConnectionTimeOut.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
         Me.nudConnectionTimeOut.Name = "nudConnectionTimeOut"
+        Me.nudConnectionTimeOut.RightToLeft = System.Windows.Forms.RightToLeft.No
         Me.nudConnectionTimeOut.Size = New System.Drawing.Size(60, 21)
         Me.nudConnectionTimeOut.TabIndex = 0
         Me.nudConnectionTimeOut.Value = New Decimal(New Integer() {1, 0, 0, 0})
