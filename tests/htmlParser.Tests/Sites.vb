@@ -23,14 +23,12 @@ Public Class Sites
         File.Delete(WrittenPage)
     End Sub
 
-    ''' <summary>A folder of sites that holds the given files, by address without http://.</summary>
-    Public Shared Function Folder(ParamArray files As String()) As String
+    ''' <summary>A folder of sites that holds one file, named by its address without http://.</summary>
+    Public Shared Function Folder(address As String, content As String) As String
         Dim root = Path.Combine(Path.GetTempPath(), Path.GetRandomFileName())
-        For i = 0 To files.Length - 1 Step 2
-            Dim file = Path.Combine(root, files(i))
-            Directory.CreateDirectory(Path.GetDirectoryName(file))
-            IO.File.WriteAllText(file, files(i + 1))
-        Next
+        Dim file = Path.Combine(root, address)
+        Directory.CreateDirectory(Path.GetDirectoryName(file))
+        IO.File.WriteAllText(file, content)
         Return root
     End Function
 
