@@ -27,6 +27,7 @@ Public Class Form1
             With mainNode
                 .Name = "ROOT"
                 .Text = documentNode.Name
+                .Tag = documentNode
             End With
 
 
@@ -36,6 +37,7 @@ Public Class Form1
                 With treeNode
                     .Name = childNode.Name
                     .Text = "Name : " & childNode.Name & " id : " & childNode.Id & " OriginalName : " & childNode.OriginalName
+                    .Tag = childNode
                 End With
 
                 AddNodes(treeNode, childNode)
@@ -58,7 +60,7 @@ Public Class Form1
                 Me.txtNodeInnerHtml.Text = Me.htmlDocument.DocumentNode.InnerHtml
                 Me.txtNodeInnerText.Text = Me.htmlDocument.DocumentNode.InnerText
             Else
-                Dim selectedNode = Me.htmlDocument.DocumentNode.ChildNodes.FindFirst(TreeView1.SelectedNode.Name)
+                Dim selectedNode As HtmlNode = TreeView1.SelectedNode.Tag
                 Me.txtNodeInnerHtml.Text = selectedNode.InnerHtml
                 Me.txtNodeInnerText.Text = selectedNode.InnerText
             End If
@@ -79,12 +81,13 @@ Public Class Form1
         Try
             Dim FoundNode As HtmlNode = Nothing
             Dim IsFounded As Boolean = False
-            For Each node In htmlDocument.DocumentNode.ChildNodes
+            For Each node In htmlDocument.DocumentNode.Descendants
 
-                If node.InnerHtml.ToLower.Contains(Me.txtSearchText.Text.ToLower) = True Then
+                If node.NodeType = HtmlNodeType.Element AndAlso node.InnerHtml.ToLower.Contains(Me.txtSearchText.Text.ToLower) = True Then
+                    ' The nodes come in document order, so the first match outside the last one's subtree ends the search.
+                    If IsFounded = True AndAlso Not node.Ancestors.Contains(FoundNode) Then Exit For
                     FoundNode = node
                     IsFounded = True
-                    Exit For
                 End If
 
             Next
@@ -115,15 +118,13 @@ Public Class Form1
     Function GetDataFromInternet(ByVal path_ As String) As String
         Dim html = ""
         Try
-            Dim objclient As New Net.WebClient()
-            Dim objstream As IO.Stream = objclient.OpenRead(path_)
-            Dim objstrmrdr As New IO.StreamReader(objstream)
+            Using objclient As New Net.WebClient(), objstream As IO.Stream = objclient.OpenRead(path_), objstrmrdr As New IO.StreamReader(objstream)
 
-            html = (objstrmrdr.ReadToEnd)
-            objstrmrdr.Close()
+                html = (objstrmrdr.ReadToEnd)
+            End Using
 
         Catch ex As Exception
-
+            Throw
         End Try
         Return html
     End Function
@@ -136,6 +137,7 @@ Public Class Form1
                 With childTreeNode
                     .Name = childNode.Name
                     .Text = "Name : " & childNode.Name & ", id : " & childNode.Id & " OriginalName : " & childNode.OriginalName
+                    .Tag = childNode
                 End With
 
                 If childNode.HasChildNodes Then
@@ -163,6 +165,7 @@ Public Class Form1
 
                 If childNode.HasChildNodes Then
                     FindAttributeValueInHtmlNodes(childNode, AttributeName, AttributeValue)
+                    If foundedHtmlNode IsNot Nothing Then Exit Sub
                 End If
 
                 If childNode.GetAttributeValue(AttributeName, "").ToLower = AttributeValue.ToLower Then
@@ -183,13 +186,14 @@ Public Class Form1
 
 
 
+            Me.foundedHtmlNode = Nothing
             Me.FindAttributeValueInHtmlNodes(Me.htmlDocument.DocumentNode, "class", "price-list-box-content")
             If Me.foundedHtmlNode IsNot Nothing Then
                 Me.txtNodeInnerHtml.Text = Me.foundedHtmlNode.InnerHtml
 
             End If
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class

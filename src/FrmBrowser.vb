@@ -16,14 +16,17 @@ Public Class FrmBrowser
 
             htmlOfIndex &= My.Resources.index_html
 
-            htmlOfIndex = Replace(htmlOfIndex, "**replace_content**", Me.html_)
+            Dim htmlDoc As New HtmlAgilityPack.HtmlDocument
+            htmlDoc.LoadHtml(Me.html_)
+            FrmMain.RemoveActiveContent(htmlDoc.DocumentNode)
+            htmlOfIndex = Replace(htmlOfIndex, "**replace_content**", htmlDoc.DocumentNode.OuterHtml)
 
 
             System.IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", htmlOfIndex, System.Text.Encoding.UTF8)
             Me.WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 End Class

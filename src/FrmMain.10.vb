@@ -40,7 +40,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(htmlDoc.DocumentNode, attributeName, attributeValue)
                     htmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -66,7 +66,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(htmlDoc.DocumentNode, attributeName, attributeValue)
                     htmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -92,7 +92,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(htmlDoc.DocumentNode, attributeName, attributeValue)
                     htmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -115,7 +115,7 @@ Partial Public Class FrmMain
                     htmlDoc.LoadHtml(htmlContent)
                     Dim htmlNode As HtmlAgilityPack.HtmlNode = Nothing
                     htmlNode = htmlDoc.GetElementbyId(elementId)
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -138,7 +138,7 @@ Partial Public Class FrmMain
                     htmlDoc.LoadHtml(htmlContent)
                     Dim htmlNode As HtmlAgilityPack.HtmlNode = Nothing
                     htmlNode = htmlDoc.GetElementbyId(elementId)
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -164,7 +164,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(htmlDoc.DocumentNode, attributeName, attributeValue)
                     htmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -191,7 +191,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(htmlDoc.DocumentNode, attributeName, attributeValue)
                     htmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__href, websiteRootAdress__src)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -217,7 +217,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(htmlDoc.DocumentNode, attributeName, attributeValue)
                     htmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = htmlNode.Clone
+                    CorrectedPathHtmlNode = htmlNode?.Clone
                     CorrectPath(Nothing, websiteRootAdress__, websiteRootAdress__)
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
@@ -234,20 +234,17 @@ Partial Public Class FrmMain
                 Case Else
             End Select
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
     Private Function GetDataFromInternet(ByVal path_ As String) As String
         Dim result As String = ""
-        Dim Streamer As IO.Stream
-        Dim Reader As IO.StreamReader
         Try
 
-            Dim WebClient As New myWebClient((My.Settings.ConnectionTimeOut * 60000))
-            Streamer = WebClient.OpenRead(path_)
-            Reader = New IO.StreamReader(Streamer)
-            result = Reader.ReadToEnd
-            Reader.Close()
+            Using WebClient As New myWebClient((My.Settings.ConnectionTimeOut * 60000)), Streamer As IO.Stream = WebClient.OpenRead(path_), Reader As New IO.StreamReader(Streamer)
+                result = Reader.ReadToEnd
+            End Using
         Catch ex As Exception
             MsgBox("پاسخی از سمت سرور دریافت نشد" + Chr(13) + Chr(10) +
                    "در زمان دیگری سعی دوباره سعی کنید" + Chr(13) + Chr(10) + Chr(13) + Chr(10) + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "خطا در برقراری ارتباط با سرور سایت")
@@ -271,6 +268,7 @@ Partial Public Class FrmMain
             For Each hh In htmlNode_.ChildNodes
                 If hh.HasChildNodes Then
                     FindAttributeValueInHtmlNodes(hh, AttributeName, AttributeValue)
+                    If Not foundedHtmlNode Is Nothing Then Return
                 End If
                 Dim RTLValue As String = hh.GetAttributeValue(AttributeName, "").ToLower
                 If RTLValue = AttributeValue.ToLower Then
@@ -283,7 +281,11 @@ Partial Public Class FrmMain
     End Sub
     Private Sub CorrectPath(htmlNode_ As HtmlAgilityPack.HtmlNode, websiteRootAdress_href As String, websiteRootAdress_src As String)
         Try
-            If htmlNode_ Is Nothing Then htmlNode_ = CorrectedPathHtmlNode
+            If htmlNode_ Is Nothing Then
+                htmlNode_ = CorrectedPathHtmlNode
+                If htmlNode_ Is Nothing Then Return
+                RemoveActiveContent(htmlNode_)
+            End If
             For Each hh In htmlNode_.ChildNodes
                 If hh.HasChildNodes Then
                     CorrectPath(hh, websiteRootAdress_href, websiteRootAdress_src)
@@ -298,7 +300,7 @@ Partial Public Class FrmMain
                             End If
                         End If
                     Next
-                    If attributeValue_extracted_.Substring(0, 1) <> "/" Then attributeValue_extracted_ = "/" + attributeValue_extracted_
+                    If Not attributeValue_extracted_.StartsWith("/") Then attributeValue_extracted_ = "/" + attributeValue_extracted_
                     hh.SetAttributeValue("src", websiteRootAdress_src + attributeValue_extracted_)
                 End If
                 Dim attributeValue_extracted__ As String = ""
@@ -311,12 +313,29 @@ Partial Public Class FrmMain
                             End If
                         End If
                     Next
-                    If attributeValue_extracted__.Substring(0, 1) <> "/" Then attributeValue_extracted__ = "/" + attributeValue_extracted__
+                    If Not attributeValue_extracted__.StartsWith("/") Then attributeValue_extracted__ = "/" + attributeValue_extracted__
                     hh.SetAttributeValue("href", websiteRootAdress_href + attributeValue_extracted__)
                 End If
             Next
         Catch ex As Exception
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Takes a fetched node's scripts, embedded objects, event handlers and script addresses out, so
+    ''' that none of them runs in the local page it is written into.
+    ''' </summary>
+    Friend Shared Sub RemoveActiveContent(htmlNode_ As HtmlAgilityPack.HtmlNode)
+        For Each hh In htmlNode_.DescendantsAndSelf.ToList
+            If hh.Name = "script" Or hh.Name = "object" Or hh.Name = "embed" Or hh.Name = "applet" Then
+                hh.Remove()
+            Else
+                For Each attribute_ In hh.Attributes.ToList
+                    Dim attributeValue_ As String = attribute_.Value.Trim.ToLower
+                    If attribute_.Name.StartsWith("on") Or attributeValue_.StartsWith("javascript:") Or attributeValue_.StartsWith("vbscript:") Then attribute_.Remove()
+                Next
+            End If
+        Next
     End Sub
 #End Region
 

@@ -177,7 +177,7 @@ Partial Public Class FrmMain
 
             FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
             CurrentNode = foundedHtmlNode
-            CorrectedPathHtmlNode = CurrentNode.Clone
+            CorrectedPathHtmlNode = CurrentNode?.Clone
 
             CorrectPath(Nothing, rootPath, rootPath)
 
@@ -200,7 +200,7 @@ Partial Public Class FrmMain
             WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
         Catch ex As Exception
-
+            MsgBox(ex.Message)
         End Try
     End Sub
 

@@ -262,7 +262,7 @@ Partial Public Class FrmMain
 
                     Dim nodeNew As HtmlNode = Nothing
                     nodeNew = doc.GetElementbyId(ElementId)
-                    CorrectedPathHtmlNode = nodeNew.Clone
+                    CorrectedPathHtmlNode = nodeNew?.Clone
 
                     CorrectPath(Nothing, scheme, Base_href)
 
@@ -295,7 +295,7 @@ Partial Public Class FrmMain
 
                     Dim nodeNew As HtmlNode = Nothing
                     nodeNew = doc.GetElementbyId(ElementId)
-                    CorrectedPathHtmlNode = nodeNew.Clone
+                    CorrectedPathHtmlNode = nodeNew?.Clone
 
                     CorrectPath(Nothing, scheme, Base_href)
 
@@ -328,7 +328,7 @@ Partial Public Class FrmMain
 
                     Dim nodeNew As HtmlNode = Nothing
                     nodeNew = doc.GetElementbyId(ElementId)
-                    CorrectedPathHtmlNode = nodeNew.Clone
+                    CorrectedPathHtmlNode = nodeNew?.Clone
 
                     CorrectPath(Nothing, scheme, Base_href)
 
@@ -361,7 +361,7 @@ Partial Public Class FrmMain
 
                     Dim nodeNew As HtmlNode = Nothing
                     nodeNew = doc.GetElementbyId(ElementId)
-                    CorrectedPathHtmlNode = nodeNew.Clone
+                    CorrectedPathHtmlNode = nodeNew?.Clone
 
                     CorrectPath(Nothing, scheme, Base_href)
 
@@ -394,7 +394,7 @@ Partial Public Class FrmMain
 
                     Dim nodeNew As HtmlNode = Nothing
                     nodeNew = doc.GetElementbyId(ElementId)
-                    CorrectedPathHtmlNode = nodeNew.Clone
+                    CorrectedPathHtmlNode = nodeNew?.Clone
 
                     CorrectPath(Nothing, scheme, Base_href)
 
@@ -427,7 +427,7 @@ Partial Public Class FrmMain
 
                     Dim nodeNew As HtmlNode = Nothing
                     nodeNew = doc.GetElementbyId(ElementId)
-                    CorrectedPathHtmlNode = nodeNew.Clone
+                    CorrectedPathHtmlNode = nodeNew?.Clone
 
                     CorrectPath(Nothing, scheme, Base_href)
 
@@ -449,7 +449,7 @@ Partial Public Class FrmMain
             End Select
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

@@ -29,7 +29,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -72,7 +72,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -119,7 +119,7 @@ Partial Public Class FrmMain
                                                   searchAttribute, searchAttributeValue)
 
                     FilteredNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -166,7 +166,7 @@ Partial Public Class FrmMain
                                                   searchAttribute, searchAttributeValue)
 
                     FilteredNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -213,7 +213,7 @@ Partial Public Class FrmMain
                                                   searchAttribute, searchAttributeValue)
 
                     FilteredNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -260,7 +260,7 @@ Partial Public Class FrmMain
                                                   searchAttribute, searchAttributeValue)
 
                     FilteredNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -302,7 +302,7 @@ Partial Public Class FrmMain
                     Dim FilteredNode As HtmlAgilityPack.HtmlNode = Nothing
                     FilteredNode = doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -326,7 +326,7 @@ Partial Public Class FrmMain
             End Select
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub
@@ -357,7 +357,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -400,7 +400,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -443,7 +443,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -486,7 +486,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -529,7 +529,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -572,7 +572,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -615,7 +615,7 @@ Partial Public Class FrmMain
                     FilteredNode =
                         doc.GetElementbyId(searchIDTerm)
 
-                    CorrectedPathHtmlNode = FilteredNode.Clone
+                    CorrectedPathHtmlNode = FilteredNode?.Clone
 
                     CorrectPath(Nothing, baseHostName, baseUrl)
 
@@ -639,7 +639,7 @@ Partial Public Class FrmMain
             End Select
 
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub

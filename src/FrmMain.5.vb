@@ -27,7 +27,7 @@ Partial Public Class FrmMain
                     mHtmlDoc.LoadHtml(bufferhtml)
                     Dim mHtmlNode As HtmlAgilityPack.HtmlNode = Nothing
                     mHtmlNode = mHtmlDoc.GetElementbyId(strHtmlElementID)
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -56,7 +56,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -82,7 +82,7 @@ Partial Public Class FrmMain
                     mHtmlDoc.LoadHtml(bufferhtml)
                     Dim mHtmlNode As HtmlAgilityPack.HtmlNode = Nothing
                     mHtmlNode = mHtmlDoc.GetElementbyId(strHtmlElementID)
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -107,7 +107,7 @@ Partial Public Class FrmMain
                     mHtmlDoc.LoadHtml(bufferhtml)
                     Dim mHtmlNode As HtmlAgilityPack.HtmlNode = Nothing
                     mHtmlNode = mHtmlDoc.GetElementbyId(strHtmlElementID)
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -133,7 +133,7 @@ Partial Public Class FrmMain
                     mHtmlDoc.LoadHtml(bufferhtml)
                     Dim mHtmlNode As HtmlAgilityPack.HtmlNode = Nothing
                     mHtmlNode = mHtmlDoc.GetElementbyId(strHtmlElementID)
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -161,7 +161,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -189,7 +189,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -218,7 +218,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -246,7 +246,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -274,7 +274,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -302,7 +302,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -330,7 +330,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -358,7 +358,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -387,7 +387,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -415,7 +415,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strBaseHref, strBaseHref)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -443,7 +443,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -471,7 +471,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -499,7 +499,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -527,7 +527,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -555,7 +555,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -583,7 +583,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -611,7 +611,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -639,7 +639,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -667,7 +667,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -696,7 +696,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -724,7 +724,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -752,7 +752,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -780,7 +780,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -808,7 +808,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -836,7 +836,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -864,7 +864,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -892,7 +892,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -920,7 +920,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -948,7 +948,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -976,7 +976,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1004,7 +1004,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1032,7 +1032,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1060,7 +1060,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1088,7 +1088,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1116,7 +1116,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1144,7 +1144,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1172,7 +1172,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1200,7 +1200,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1228,7 +1228,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1245,8 +1245,8 @@ Partial Public Class FrmMain
 
                 Case 44 'CINEMATIKET
                     Dim strUrl = "http://cinematicket.org/?p=films"
-                    Dim strBaseHref = "http://www.car.ir"
-                    Dim strAbsoluteUrl = "http://www.car.ir"
+                    Dim strBaseHref = "http://cinematicket.org"
+                    Dim strAbsoluteUrl = "http://cinematicket.org"
                     Dim strClass = "class"
                     Dim strClassValue = "boxoffice"
                     Dim bufferhtml = GetDataFromInternet(strUrl)
@@ -1256,7 +1256,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(mHtmlDoc.DocumentNode, strClass, strClassValue)
                     mHtmlNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = mHtmlNode.Clone
+                    CorrectedPathHtmlNode = mHtmlNode?.Clone
                     CorrectPath(Nothing, strAbsoluteUrl, strAbsoluteUrl)
                     mHtmlNode = CorrectedPathHtmlNode
                     Dim bufferStr = ""
@@ -1273,7 +1273,7 @@ Partial Public Class FrmMain
 
             End Select
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub

@@ -30,6 +30,7 @@ Partial Public Class FrmMain
                     node = foundedHtmlNode
                     content = ""
                     If node IsNot Nothing Then
+                        RemoveActiveContent(node)
                         content = content & ReplaceSingleQute("<div class='col-md-12'>") & vbCrLf
                         content &= node.OuterHtml
                         content &= "</div>" & vbCrLf
@@ -56,6 +57,7 @@ Partial Public Class FrmMain
                     node = foundedHtmlNode
                     content = ""
                     If node IsNot Nothing Then
+                        RemoveActiveContent(node)
                         content = content & ReplaceSingleQute("<div class='col-md-12'>") & vbCrLf
                         content &= node.OuterHtml
                         content &= "</div>" & vbCrLf
@@ -81,7 +83,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -108,7 +110,7 @@ Partial Public Class FrmMain
                     doc.LoadHtml(html)
                     node = Nothing
                     node = doc.GetElementbyId(elementId)
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -124,7 +126,7 @@ Partial Public Class FrmMain
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
             End Select
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 #End Region
@@ -153,7 +155,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -183,7 +185,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -213,7 +215,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -240,7 +242,7 @@ Partial Public Class FrmMain
                     doc.LoadHtml(html)
                     node = Nothing
                     node = doc.GetElementbyId(elementId)
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -270,7 +272,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -300,7 +302,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -330,7 +332,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -346,7 +348,7 @@ Partial Public Class FrmMain
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
             End Select
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 #End Region
@@ -375,7 +377,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -405,7 +407,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -432,7 +434,7 @@ Partial Public Class FrmMain
                     doc.LoadHtml(html)
                     node = Nothing
                     node = doc.GetElementbyId(elementId)
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -459,7 +461,7 @@ Partial Public Class FrmMain
                     doc.LoadHtml(html)
                     node = Nothing
                     node = doc.GetElementbyId(elementId)
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -490,7 +492,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, mediaUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -521,7 +523,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, mediaUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -551,7 +553,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attributeName, attributeValue)
                     node = foundedHtmlNode
-                    CorrectedPathHtmlNode = node.Clone()
+                    CorrectedPathHtmlNode = node?.Clone()
                     CorrectPath(Nothing, siteUrl, siteUrl)
                     node = CorrectedPathHtmlNode
                     content = ""
@@ -567,7 +569,7 @@ Partial Public Class FrmMain
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
             End Select
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

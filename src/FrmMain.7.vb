@@ -35,7 +35,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -61,7 +61,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -87,7 +87,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -110,7 +110,7 @@ Partial Public Class FrmMain
                     l_HtmlDoc.LoadHtml(l_Html)
                     Dim l_Node As HtmlAgilityPack.HtmlNode = Nothing
                     l_Node = l_HtmlDoc.GetElementbyId(l_FilterText)
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -133,7 +133,7 @@ Partial Public Class FrmMain
                     l_HtmlDoc.LoadHtml(l_Html)
                     Dim l_Node As HtmlAgilityPack.HtmlNode = Nothing
                     l_Node = l_HtmlDoc.GetElementbyId(l_FilterText)
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -159,7 +159,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -186,7 +186,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_RemovePath)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -212,7 +212,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -229,6 +229,7 @@ Partial Public Class FrmMain
                 Case Else
             End Select
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 
@@ -247,7 +248,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -273,7 +274,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -296,7 +297,7 @@ Partial Public Class FrmMain
                     l_HtmlDoc.LoadHtml(l_Html)
                     Dim l_Node As HtmlAgilityPack.HtmlNode = Nothing
                     l_Node = l_HtmlDoc.GetElementbyId(l_FilterText)
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -319,7 +320,7 @@ Partial Public Class FrmMain
                     l_HtmlDoc.LoadHtml(l_Html)
                     Dim l_Node As HtmlAgilityPack.HtmlNode = Nothing
                     l_Node = l_HtmlDoc.GetElementbyId(l_FilterText)
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -345,7 +346,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -372,7 +373,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_RemovePath)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -398,7 +399,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
-                    CorrectedPathHtmlNode = l_Node.Clone
+                    CorrectedPathHtmlNode = l_Node?.Clone
                     CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithW3Path)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
@@ -415,6 +416,7 @@ Partial Public Class FrmMain
                 Case Else
             End Select
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

@@ -36,7 +36,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -77,7 +77,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -117,7 +117,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -154,7 +154,7 @@ Partial Public Class FrmMain
                     Dim myNode As HtmlAgilityPack.HtmlNode = Nothing
 
                     myNode = doc.GetElementbyId(AttrituteId)
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -190,7 +190,7 @@ Partial Public Class FrmMain
                     Dim myNode As HtmlAgilityPack.HtmlNode = Nothing
 
                     myNode = doc.GetElementbyId(AttrituteId)
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -230,7 +230,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -272,7 +272,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath2)
                     myNode = CorrectedPathHtmlNode
 
@@ -312,7 +312,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -338,7 +338,7 @@ Partial Public Class FrmMain
 
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 
@@ -369,7 +369,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -410,7 +410,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -447,7 +447,7 @@ Partial Public Class FrmMain
                     Dim myNode As HtmlAgilityPack.HtmlNode = Nothing
 
                     myNode = doc.GetElementbyId(AttrituteId)
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -483,7 +483,7 @@ Partial Public Class FrmMain
                     Dim myNode As HtmlAgilityPack.HtmlNode = Nothing
 
                     myNode = doc.GetElementbyId(AttrituteId)
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -520,7 +520,7 @@ Partial Public Class FrmMain
                     Dim myNode As HtmlAgilityPack.HtmlNode = Nothing
 
                     myNode = doc.GetElementbyId(AttrituteId)
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -560,7 +560,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -602,7 +602,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath2)
                     myNode = CorrectedPathHtmlNode
 
@@ -643,7 +643,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, AttrituteName, AttrituteValue)
                     myNode = foundedHtmlNode
-                    CorrectedPathHtmlNode = myNode.Clone
+                    CorrectedPathHtmlNode = myNode?.Clone
                     CorrectPath(Nothing, enBasePath, enBasePath)
                     myNode = CorrectedPathHtmlNode
 
@@ -668,7 +668,7 @@ Partial Public Class FrmMain
 
 
         Catch ex As Exception
-
+            Throw
         End Try
     End Sub
 

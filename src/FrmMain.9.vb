@@ -26,7 +26,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -65,7 +65,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -101,7 +101,7 @@ Partial Public Class FrmMain
 
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -139,7 +139,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -180,7 +180,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -219,7 +219,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -242,7 +242,7 @@ Partial Public Class FrmMain
             End Select
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -271,7 +271,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -309,7 +309,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -348,7 +348,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -383,7 +383,7 @@ Partial Public Class FrmMain
 
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -419,7 +419,7 @@ Partial Public Class FrmMain
 
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -458,7 +458,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -482,7 +482,7 @@ Partial Public Class FrmMain
             End Select
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
@@ -511,7 +511,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -546,7 +546,7 @@ Partial Public Class FrmMain
 
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -585,7 +585,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -620,7 +620,7 @@ Partial Public Class FrmMain
 
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -659,7 +659,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -695,7 +695,7 @@ Partial Public Class FrmMain
 
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -734,7 +734,7 @@ Partial Public Class FrmMain
                     foundedHtmlNode = Nothing
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
-                    CorrectedPathHtmlNode = result.Clone
+                    CorrectedPathHtmlNode = result?.Clone
                     CorrectPath(Nothing, startPathClass, startPath)
                     result = CorrectedPathHtmlNode
 
@@ -757,7 +757,7 @@ Partial Public Class FrmMain
             End Select
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 

@@ -19,6 +19,14 @@ Public Class Form1Tests
             parser.TreeView1.SelectedNode = html.Nodes("head")
             Assert.Contains("<title>ورزش سه</title>", parser.txtNodeInnerHtml.Text)
             Assert.Equal("ورزش سه", parser.txtNodeInnerText.Text.Trim)
+
+            parser.TreeView1.SelectedNode = html.Nodes("body").Nodes.Find("div", False)(1)
+            Assert.StartsWith(vbLf & "<h2>آخرین اخبار فوتبال ایران و جهان", parser.txtNodeInnerHtml.Text)
+
+            parser.txtUrl.Text = "http://www.varzesh3.com/missing"
+            Assert.Equal(1, Sites.MessageBoxesShownBy(Sub() parser.Button1.PerformClick()))
+            Assert.Contains("<title>ورزش سه</title>", parser.txthtml.Text)
+            Assert.NotNull(parser.TreeView1.Nodes("ROOT"))
         End Using
     End Sub
 
@@ -33,8 +41,8 @@ Public Class Form1Tests
             parser.txtNodeInnerHtml.Text = ""
             parser.txtSearchText.Text = "صفحه اصلی ورزش"
             parser.btnSearchByText.PerformClick()
-            Assert.Contains("<div class=""menu"">", parser.txtNodeInnerHtml.Text)
-            Assert.Contains("صفحه اصلی ورزش سه", parser.txtNodeInnerText.Text)
+            Assert.Equal("صفحه اصلی ورزش سه", parser.txtNodeInnerHtml.Text)
+            Assert.Equal("صفحه اصلی ورزش سه", parser.txtNodeInnerText.Text)
         End Using
     End Sub
 
@@ -50,10 +58,20 @@ Public Class Form1Tests
             parser.btnViewInBrowser.PerformClick()
             Dim page = Sites.ReadWrittenPage()
             Assert.Contains("<html dir=""rtl""", page)
-            Assert.Contains(parser.txtNodeInnerHtml.Text, page)
+            Assert.Contains("<tr><td><a href=""/car/305548"">ایران خودرو مدل پایه</a></td><td>560</td></tr>", page)
+            Assert.Contains("<script>", parser.txtNodeInnerHtml.Text)
+            Assert.DoesNotContain("<script>", page)
+            Using blocked = Sites.BlockWrittenPage()
+                Assert.Equal(1, Sites.MessageBoxesShownBy(Sub() parser.btnViewInBrowser.PerformClick()))
+            End Using
             For Each browser In Application.OpenForms.OfType(Of FrmBrowser).ToList
                 browser.Close()
             Next
+
+            parser.txtUrl.Text = "http://www.car.ir/price/Saipa"
+            parser.Button1.PerformClick()
+            parser.Button2.PerformClick()
+            Assert.Contains("سایپا مدل پایه", parser.txtNodeInnerHtml.Text)
         End Using
     End Sub
 End Class

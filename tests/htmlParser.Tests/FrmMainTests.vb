@@ -54,6 +54,8 @@ Public Class FrmMainTests
             Assert.Contains("src=""" & site & "/", page)
             Assert.DoesNotContain("href=""/", page)
             Assert.DoesNotContain("src="".", page)
+            Assert.DoesNotContain("<script", page)
+            Assert.DoesNotContain("onclick", page)
             Assert.True(form.btnGo.Enabled And form.SideBar1.Enabled And form.cboSelection.Enabled)
         End Using
     End Sub
@@ -71,14 +73,24 @@ Public Class FrmMainTests
     End Sub
 
     <Fact>
-    Public Sub Go_WritesNoPageWhereTheSourceLacksTheElement()
+    Public Sub Go_WritesAnEmptyPageWhereTheSourceLacksTheElement()
         Dim folder = Sites.Folder("www.varzesh3.com/leaguecomshow.do_machesid=standing90-900129-900507-full", "<html><body><div id='other'>جدول</div></body></html>")
         Using standIn As New Sites(folder), form = ShowMain()
             form.ButtonItem9.PerformClick()
             form.btnGo.PerformClick()
 
-            Assert.Null(Sites.ReadWrittenPage())
+            Assert.Contains("<body>" & vbLf & vbLf & "</body>", Sites.ReadWrittenPage())
             Assert.True(form.btnGo.Enabled)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Go_ShowsTheErrorWhereThePageCannotBeWritten()
+        Using standIn As New Sites, form = ShowMain(), blocked = Sites.BlockWrittenPage()
+            form.ButtonItem9.PerformClick()
+
+            Assert.Equal(1, Sites.MessageBoxesShownBy(Sub() form.btnGo.PerformClick()))
+            Assert.True(form.btnGo.Enabled And form.SideBar1.Enabled And form.cboSelection.Enabled)
         End Using
     End Sub
 

@@ -41,6 +41,36 @@ Public Class Sites
         GetType(Timer).GetMethod("OnTick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(timer, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>Runs the action, closing each message box that it shows; returns their number.</summary>
+    Public Shared Function MessageBoxesShownBy(action As Action) As Integer
+        Dim shown = 0
+        Using closer As New Timer With {.Interval = 100}
+            AddHandler closer.Tick, Sub()
+                                        For Each box In Application.OpenForms.Cast(Of Form).Where(Function(open) open.Modal).ToList
+                                            shown += 1
+                                            box.Close()
+                                        Next
+                                    End Sub
+            closer.Start()
+            action()
+        End Using
+        Return shown
+    End Function
+
+    ''' <summary>Puts a folder where the program writes its page, so that the page can't be written.</summary>
+    Public Shared Function BlockWrittenPage() As IDisposable
+        File.Delete(WrittenPage)
+        Directory.CreateDirectory(WrittenPage)
+        Return New Blocked
+    End Function
+
+    Private Class Blocked
+        Implements IDisposable
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Directory.Delete(WrittenPage)
+        End Sub
+    End Class
+
     Public Sub Dispose() Implements IDisposable.Dispose
         server.Stop()
     End Sub
