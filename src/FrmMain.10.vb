@@ -25,7 +25,7 @@ Partial Public Class FrmMain
     End Enum
 
 #Region "Function_Sub"
-    Private Sub SelectionMode_16()
+    Private Sub ShowSportsNews()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0 'فارس نیوز --> اخبار ورزشی

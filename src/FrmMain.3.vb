@@ -165,51 +165,51 @@ Partial Public Class FrmMain
                 Case SelectionMode.None
 
                 Case SelectionMode.جدول_لیگهای_ورزشی
-                    SelectionMode_1()
+                    ShowLeagueTables()
 
                 Case SelectionMode.آخرین_اخبار_ورزشی
-                    SelectionMode_2()
+                    ShowLatestSportsNews()
 
                 Case SelectionMode.آخرین_قیمت_سکه_طلا_ارز
-                    SelectionMode_3()
+                    ShowCoinGoldAndCurrencyPrices()
 
                 Case SelectionMode.آخرین_قیمت_خودرو
-                    SelectionMode_4()
+                    ShowCarPrices()
 
                 Case SelectionMode.اخبار_سینما
-                    SelectionMode_5()
+                    ShowCinemaNews()
 
                 Case SelectionMode.اخبار_از_خبرگزاریهای_مهم
 
                 Case SelectionMode.عناوین_اخبار_روز
-                    SelectionMode_7()
+                    ShowNewsHeadlines()
 
                 Case SelectionMode.اخبار_سیاسی
-                    SelectionMode_8()
+                    ShowPoliticalNews()
 
                 Case SelectionMode.اخبار_اقتصادی
-                    SelectionMode_9()
+                    ShowEconomicNews()
 
                 Case SelectionMode.اخبار_بین_الملل
-                    SelectionMode_10()
+                    ShowInternationalNews()
 
                 Case SelectionMode.اخبار_اجتماعی
-                    SelectionMode_11()
+                    ShowSocialNews()
 
                 Case SelectionMode.اخبار_فرهنگی_و_هنری
-                    SelectionMode_12()
+                    ShowCulturalAndArtNews()
 
                 Case SelectionMode.اخبار_علمی
-                    SelectionMode_13()
+                    ShowScienceNews()
 
                 Case SelectionMode.اخبار_مجلس
-                    SelectionMode_14()
+                    ShowParliamentNews()
 
                 Case SelectionMode.اخبار_فناوری
-                    SelectionMode_15()
+                    ShowTechnologyNews()
 
                 Case SelectionMode.اخبار_ورزشی
-                    SelectionMode_16()
+                    ShowSportsNews()
 
             End Select
 
@@ -245,7 +245,7 @@ Partial Public Class FrmMain
 
 #Region "get data functions"
 
-    Private Sub SelectionMode_1()
+    Private Sub ShowLeagueTables()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0

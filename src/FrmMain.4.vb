@@ -3,7 +3,7 @@ Imports DevComponents.DotNetBar
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub SelectionMode_2()
+    Private Sub ShowLatestSportsNews()
         Try
             Dim selectedIndex = cboSelection.SelectedIndex
             Select Case selectedIndex
@@ -331,7 +331,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub SelectionMode_3()
+    Private Sub ShowCoinGoldAndCurrencyPrices()
         Try
             Dim selectedIndex = cboSelection.SelectedIndex
             Select Case selectedIndex

@@ -13,7 +13,7 @@ Imports Microsoft.Win32
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub SelectionMode_4()
+    Private Sub ShowCarPrices()
 
         Try
             Select Case cboSelection.SelectedIndex

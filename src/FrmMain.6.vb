@@ -5,12 +5,12 @@ Imports System.IO
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-#Region "Selection Mode 5"
+#Region "cinema news"
 
     ''' <summary> cinema
-    ''' cboMode.SelectedIndex = 5
+    ''' SelectionMode.اخبار_سینما
     ''' </summary>
-    Private Sub SelectionMode_5()
+    Private Sub ShowCinemaNews()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0
@@ -131,12 +131,12 @@ Partial Public Class FrmMain
     End Sub
 #End Region
 
-#Region "Selection Mode 7"
+#Region "news headlines"
 
     ''' <summary>news
-    ''' cboMode.SelectedIndex = 7
+    ''' SelectionMode.عناوین_اخبار_روز
     ''' </summary>
-    Private Sub SelectionMode_7()
+    Private Sub ShowNewsHeadlines()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0
@@ -353,12 +353,12 @@ Partial Public Class FrmMain
     End Sub
 #End Region
 
-#Region "Selection Mode 8"
+#Region "political news"
 
     ''' <summary>political news
-    ''' cboMode.SelectedIndex = 8
+    ''' SelectionMode.اخبار_سیاسی
     ''' </summary>
-    Private Sub SelectionMode_8()
+    Private Sub ShowPoliticalNews()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0

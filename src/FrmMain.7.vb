@@ -20,7 +20,7 @@ Partial Public Class FrmMain
 
 #Region "Main Selection"
 
-    Private Sub SelectionMode_9()
+    Private Sub ShowEconomicNews()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0
@@ -233,7 +233,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
-    Private Sub SelectionMode_10()
+    Private Sub ShowInternationalNews()
         Try
             Select Case cboSelection.SelectedIndex
                 Case 0

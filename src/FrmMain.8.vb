@@ -9,7 +9,7 @@ Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
 
-    Private Sub SelectionMode_11()
+    Private Sub ShowSocialNews()
         Try
 
 
@@ -342,7 +342,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
 
-    Private Sub SelectionMode_12()
+    Private Sub ShowCulturalAndArtNews()
         Try
 
 

@@ -3,7 +3,7 @@ Imports HtmlAgilityPack
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    Private Sub SelectionMode_13()
+    Private Sub ShowScienceNews()
         Try
 
             Select Case cboSelection.SelectedIndex
@@ -248,7 +248,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub SelectionMode_14()
+    Private Sub ShowParliamentNews()
         Try
 
             Select Case cboSelection.SelectedIndex
@@ -488,7 +488,7 @@ Partial Public Class FrmMain
 
     End Sub
 
-    Private Sub SelectionMode_15()
+    Private Sub ShowTechnologyNews()
         Try
 
             Select Case cboSelection.SelectedIndex
