@@ -270,8 +270,8 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(hh, AttributeName, AttributeValue)
                     If Not foundedHtmlNode Is Nothing Then Return
                 End If
-                Dim RTLValue As String = hh.GetAttributeValue(AttributeName, "").ToLower
-                If RTLValue = AttributeValue.ToLower Then
+                Dim nodeAttributeValue As String = hh.GetAttributeValue(AttributeName, "").ToLower
+                If nodeAttributeValue = AttributeValue.ToLower Then
                     foundedHtmlNode = hh
                     Return
                 End If
@@ -363,12 +363,12 @@ Partial Public Class FrmMain
     Private Sub Timer_NewVersion_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer_NewVersion.Tick
         Try
             Try
-                Dim vercoren As String = My.Application.Info.Version.ToString
-                Dim veraft As String = GetDataFromInternet("http://updates.example/files/surfingversion.txt")
-                If veraft.Trim = "" Then Exit Sub
-                If CompareVersion_IsGreaterThan(vercoren.Trim, veraft.Trim) Then
+                Dim currentVersion As String = My.Application.Info.Version.ToString
+                Dim newVersion As String = GetDataFromInternet("http://updates.example/files/surfingversion.txt")
+                If newVersion.Trim = "" Then Exit Sub
+                If CompareVersion_IsGreaterThan(currentVersion.Trim, newVersion.Trim) Then
                     FrmNewerVersion.DesktopLocation = New Point(Me.Right - (FrmNewerVersion.Width + 10), Me.Bottom - (FrmNewerVersion.Height + 10))
-                    FrmNewerVersion.NewVersion_ = veraft
+                    FrmNewerVersion.NewVersion_ = newVersion
                     FrmNewerVersion.Show()
                 End If
             Catch ex As Exception

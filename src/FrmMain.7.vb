@@ -176,7 +176,7 @@ Partial Public Class FrmMain
                 Case 6
                     Dim l_Site As String = "http://www.irna.ir/fa/services/20/%D8%A7%D9%82%D8%AA%D8%B5%D8%A7%D8%AF%DB%8C"
                     Dim l_ReplaceWithW3Path As String = "http://www.irna.ir"
-                    Dim l_RemovePath As String = "http://www.irna.ir"
+                    Dim l_ReplaceWithSrcPath As String = "http://www.irna.ir"
                     Dim l_FilterClassOrID As String = "class"
                     Dim l_FilterText As String = "Box1"
                     Dim l_Html As String = GetDataFromInternet(l_Site)
@@ -187,7 +187,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
                     CorrectedPathHtmlNode = l_Node?.Clone
-                    CorrectPath(Nothing, l_ReplaceWithW3Path, l_RemovePath)
+                    CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithSrcPath)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
                     If l_Node IsNot Nothing Then
@@ -363,7 +363,7 @@ Partial Public Class FrmMain
                 Case 5
                     Dim l_Site As String = "http://www.irna.ir/fa/services/1/%D8%AE%D8%A7%D8%B1%D8%AC%DB%8C"
                     Dim l_ReplaceWithW3Path As String = "http://www.irna.ir"
-                    Dim l_RemovePath As String = "http://www.irna.ir"
+                    Dim l_ReplaceWithSrcPath As String = "http://www.irna.ir"
                     Dim l_FilterClassOrID As String = "class"
                     Dim l_FilterText As String = "Box1"
                     Dim l_Html As String = GetDataFromInternet(l_Site)
@@ -374,7 +374,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(l_HtmlDoc.DocumentNode, l_FilterClassOrID, l_FilterText)
                     l_Node = foundedHtmlNode
                     CorrectedPathHtmlNode = l_Node?.Clone
-                    CorrectPath(Nothing, l_ReplaceWithW3Path, l_RemovePath)
+                    CorrectPath(Nothing, l_ReplaceWithW3Path, l_ReplaceWithSrcPath)
                     l_Node = CorrectedPathHtmlNode
                     Dim l_DivContentHtml As String = ""
                     If l_Node IsNot Nothing Then

@@ -14,7 +14,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "centercolumn col-xs-11 col-sm-8 col-md-6 col-lg-6 pull-right"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -27,7 +27,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -39,11 +39,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
                 Case 1 '******************************************************************************* Science And Tech *******************************************
 
@@ -53,7 +53,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "ser_col2"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -66,7 +66,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -78,11 +78,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 2
@@ -91,7 +91,7 @@ Partial Public Class FrmMain
                     Dim firstPartDomain = "http://www.mehrnews.com"
                     Dim attrValue = "news"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -102,7 +102,7 @@ Partial Public Class FrmMain
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -114,11 +114,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
                 Case 3
                     '****************************************************************************************  Science 
@@ -127,7 +127,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "top news-top3"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -140,7 +140,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -152,11 +152,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 4
@@ -168,7 +168,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "Box1"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomainText
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -181,7 +181,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -193,11 +193,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 5
@@ -207,7 +207,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "Centers"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -220,7 +220,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -232,11 +232,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
             End Select
@@ -259,7 +259,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "centercolumn col-xs-11 col-sm-8 col-md-6 col-lg-6 pull-right"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -272,7 +272,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -284,11 +284,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
                 Case 1
                     '****************************************************************************************
@@ -297,7 +297,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "majles_c_news"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -310,7 +310,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -322,11 +322,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 2
@@ -336,7 +336,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "list_col1"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -349,7 +349,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -361,11 +361,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
                 Case 3
                     '****************************************************************************************
@@ -373,7 +373,7 @@ Partial Public Class FrmMain
                     Dim firstPartDomain = "http://www.tasnimnews.com"
                     Dim attrValue = "gkMainbody"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -384,7 +384,7 @@ Partial Public Class FrmMain
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -396,11 +396,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 4
@@ -409,7 +409,7 @@ Partial Public Class FrmMain
                     Dim firstPartDomain = "http://www.mehrnews.com"
                     Dim attrValue = "news"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -420,7 +420,7 @@ Partial Public Class FrmMain
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -432,11 +432,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 5
@@ -446,7 +446,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "top news-top3"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -459,7 +459,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -471,11 +471,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
 
@@ -499,7 +499,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "list_col1"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -512,7 +512,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -524,11 +524,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
                 Case 1
                     '****************************************************************************************
@@ -536,7 +536,7 @@ Partial Public Class FrmMain
                     Dim firstPartDomain = "http://www.zoomit.ir"
                     Dim attrValue = "k2Container"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -547,7 +547,7 @@ Partial Public Class FrmMain
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -559,11 +559,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 2
@@ -573,7 +573,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "large-6 medium-8 large-push-3 columns main-content"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -586,7 +586,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -598,11 +598,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
                 Case 3
                     '****************************************************************************************
@@ -610,7 +610,7 @@ Partial Public Class FrmMain
                     Dim firstPartDomain = "http://www.itna.ir"
                     Dim attrValue = "main_div23"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -621,7 +621,7 @@ Partial Public Class FrmMain
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -633,11 +633,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 4
@@ -647,7 +647,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "cat-box-content"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -660,7 +660,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -672,11 +672,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 5
@@ -685,7 +685,7 @@ Partial Public Class FrmMain
                     Dim firstPartDomain = "http://www.mehrnews.com"
                     Dim attrValue = "news"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -696,7 +696,7 @@ Partial Public Class FrmMain
                     Dim result As HtmlNode = Nothing
                     result = doc.GetElementbyId(attrValue)
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -708,11 +708,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
                 Case 6
@@ -722,7 +722,7 @@ Partial Public Class FrmMain
                     Dim attrName = "class"
                     Dim attrValue = "top news-top3"
                     '********************************************************************************************
-                    Dim startPathClass As String = firstPartDomain
+                    Dim startPathHref As String = firstPartDomain
                     Dim startPath As String = firstPartDomain
 
                     Dim html As String = GetDataFromInternet(mainUrl)
@@ -735,7 +735,7 @@ Partial Public Class FrmMain
                     FindAttributeValueInHtmlNodes(doc.DocumentNode, attrName, attrValue)
                     result = foundedHtmlNode
                     CorrectedPathHtmlNode = result?.Clone
-                    CorrectPath(Nothing, startPathClass, startPath)
+                    CorrectPath(Nothing, startPathHref, startPath)
                     result = CorrectedPathHtmlNode
 
                     Dim SaveNodeString = ""
@@ -747,11 +747,11 @@ Partial Public Class FrmMain
                         SaveNodeString &= "</div>" & vbCrLf
                     End If
 
-                    Dim sss = ""
-                    sss &= My.Resources.index_html
-                    sss = Replace(sss, "**replace_content**", SaveNodeString)
+                    Dim pageContent = ""
+                    pageContent &= My.Resources.index_html
+                    pageContent = Replace(pageContent, "**replace_content**", SaveNodeString)
 
-                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", sss, System.Text.Encoding.UTF8())
+                    IO.File.WriteAllText(Application.StartupPath & "\html\html_templates\index.html", pageContent, System.Text.Encoding.UTF8())
                     WebBrowser1.Navigate(Application.StartupPath & "\html\html_templates\index.html")
 
             End Select
