@@ -45,9 +45,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -71,9 +71,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -97,9 +97,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -120,9 +120,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -143,9 +143,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -169,9 +169,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -196,9 +196,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -222,9 +222,9 @@ Partial Public Class FrmMain
                     htmlNode = CorrectedPathHtmlNode
                     Dim strContent As String = ""
                     If Not htmlNode Is Nothing Then
-                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + Chr(13) + Chr(10)
+                        strContent += ReplaceSingleQute("<div class='col-md-12'>") + vbCrLf
                         strContent += htmlNode.OuterHtml
-                        strContent += "</div>" + Chr(13) + Chr(10)
+                        strContent += "</div>" + vbCrLf
                     End If
                     Dim finalContent As String = ""
                     finalContent += My.Resources.index_html
@@ -246,8 +246,8 @@ Partial Public Class FrmMain
                 result = Reader.ReadToEnd
             End Using
         Catch ex As Exception
-            MsgBox("پاسخی از سمت سرور دریافت نشد" + Chr(13) + Chr(10) +
-                   "در زمان دیگری سعی دوباره سعی کنید" + Chr(13) + Chr(10) + Chr(13) + Chr(10) + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "خطا در برقراری ارتباط با سرور سایت")
+            MsgBox("پاسخی از سمت سرور دریافت نشد" + vbCrLf +
+                   "در زمان دیگری سعی دوباره سعی کنید" + vbCrLf + vbCrLf + ex.Message, MsgBoxStyle.Critical + MsgBoxStyle.MsgBoxRight, "خطا در برقراری ارتباط با سرور سایت")
         End Try
         Return result
     End Function
@@ -255,7 +255,7 @@ Partial Public Class FrmMain
     Private Function ReplaceSingleQute(ByVal value_ As String) As String
         Dim returnValue As String = ""
         Try
-            returnValue = Replace(value_, "'", Chr(34))
+            returnValue = Replace(value_, "'", ControlChars.Quote)
         Catch ex As Exception
         End Try
         Return returnValue

@@ -5,8 +5,7 @@ Partial Public Class FrmMain
 
     Private Sub ShowLatestSportsNews()
         Try
-            Dim selectedIndex = cboSelection.SelectedIndex
-            Select Case selectedIndex
+            Select Case cboSelection.SelectedIndex
 				Case 0
                     '
 					' ورزشی
@@ -333,8 +332,7 @@ Partial Public Class FrmMain
 
     Private Sub ShowCoinGoldAndCurrencyPrices()
         Try
-            Dim selectedIndex = cboSelection.SelectedIndex
-            Select Case selectedIndex
+            Select Case cboSelection.SelectedIndex
                 Case 0
                     '
 					' بازار اونس طلا
