@@ -66,10 +66,6 @@ Partial Public Class FrmMain
     Friend WithEvents Timer_NewVersion As System.Windows.Forms.Timer
 
 #Region "fields"
-
-#End Region
-
-#Region "................................fields"
     Private SelectionMode_ As SelectionMode = SelectionMode.None
     ''' <summary>
     ''' Both node fields start as Nothing, so any code reading them must handle the case where no
